@@ -1,0 +1,292 @@
+Public Class OptDlg
+
+#Region " Declarations "
+
+    Private File_to_Load As String
+    Private RAM As Integer
+    Private Optzs(4) As Boolean
+    Private total_s As Integer
+    Private total_p As Integer
+
+    ''' <summary>
+    ''' Indices 1 to 19 are read here and must be filled before the form loads.
+    ''' </summary>
+    Public Dlgs2(20) As String
+
+    Public Declare Function EmptyWorkingSet Lib "psapi.dll" (ByVal hProcess As Integer) As Integer
+
+#End Region
+
+#Region " Load System Values/Optimizations "
+
+    Private Sub Load_System_Values() Handles Me.Load
+        KryptonButton1.Text = Dlgs2(18)
+        KryptonListBox1.Items.Clear()
+
+        If Main.KryptonCheckBox1.Checked = True Then
+            Optzs(1) = True
+        Else
+            Optzs(1) = False
+        End If
+        If Main.KryptonCheckBox2.Checked = True Then
+            Optzs(2) = True
+        Else
+            Optzs(2) = False
+        End If
+        If Main.KryptonCheckBox3.Checked = True Then
+            Optzs(3) = True
+        Else
+            Optzs(3) = False
+        End If
+        If Main.KryptonCheckBox4.Checked = True Then
+            Optzs(4) = True
+        Else
+            Optzs(4) = False
+        End If
+
+        If Optzs(4) = True Then
+            total_p = Process.GetProcesses.Length
+        End If
+
+        Dim x As Integer
+        ' Optzs(0) is never set, so only options 1 to 4 are counted.
+        For Each optz In Optzs
+            If optz = True Then x += 1
+        Next
+
+        ProgressBar1.Value = 0
+        ' Start_Optimizing steps once up front and once per checked task, so Maximum is the task
+        ' count plus one; two checked boxes give 3.
+        ProgressBar1.Maximum = x + 1
+
+        If My.Computer.Info.OSVersion.StartsWith("5") Then
+            File_to_Load = Application.StartupPath & "\services_xp.mzgb"
+        Else ' vista or win7
+            File_to_Load = Application.StartupPath & "\services_vista7.mzgb"
+        End If
+    End Sub
+
+    Private Sub Load_Optimizations() Handles Me.Shown
+        bw.RunWorkerAsync()
+        Application.DoEvents()
+    End Sub
+
+    Private Sub Start_Optimizing() Handles bw.DoWork
+        ProgressBar1.PerformStep()
+        If Optzs(1) = True Then
+            Optimize_Services()
+        End If
+        If Optzs(4) = True Then
+            Optimize_Idle_Tasks()
+        End If
+        If Optzs(3) = True Then
+            Begin_Priority_Control()
+        End If
+        If Optzs(2) = True Then
+            Optimize_RAM()
+        End If
+    End Sub
+
+#End Region
+
+#Region " Controls "
+
+    Private Sub Optimize_Services()
+        Add_LV_Title(Dlgs2(1), 0)
+
+        ' The file holds one service name per line.
+        Dim s() As String = IO.File.ReadAllLines(File_to_Load)
+
+        ProgressBar2.Value = 0
+        ProgressBar2.Maximum = s.Length
+        total_s = s.Length
+
+        For Each sm As String In s
+            Try
+                ' A name that cannot be opened or stopped is skipped, but the bar still steps so
+                ' it ends at s.Length. The entry is listed before Stop runs, so it shows even if
+                ' stopping fails.
+                Dim svc As New ServiceProcess.ServiceController(sm)
+                Add_LV_Item(svc.DisplayName, Dlgs2(2), 5)
+                svc.Stop()
+            Catch
+            End Try
+            ProgressBar2.PerformStep()
+        Next
+        ProgressBar1.PerformStep()
+
+        Add_LV_Item(Dlgs2(4), Dlgs2(3), 5)
+    End Sub
+
+    Private Sub Optimize_Idle_Tasks()
+        Add_LV_Title(Dlgs2(5), 3)
+
+        ProgressBar2.Maximum = 3
+        ' Starting at 2 of 3 lets the single PerformStep below fill the bar.
+        ProgressBar2.Value = 2
+
+        Try
+            Shell(Environment.SystemDirectory + "/Rundll32.exe advapi32.dll,ProcessIdleTasks", vbHide)
+            Dim time As Integer
+            Dim numrnd As New Random
+            ' Shell does not wait, so this pauses 3 to just under 7 seconds to give the idle tasks
+            ' time to run.
+            time = numrnd.Next(3000, 7000)
+            Threading.Thread.Sleep(time)
+        Catch
+        End Try
+
+        ProgressBar2.PerformStep()
+        ProgressBar1.PerformStep()
+        Add_LV_Item(Dlgs2(5), Dlgs2(6), 4)
+    End Sub
+
+    Private Sub Begin_Priority_Control()
+        Add_LV_Title(Dlgs2(7), 2)
+
+        ProgressBar2.Maximum = 3
+        ProgressBar2.Value = 2
+
+        Main.Start_Ticking()
+        Add_LV_Item(Dlgs2(4), Dlgs2(8), 4)
+
+        ProgressBar2.PerformStep()
+        ProgressBar1.PerformStep()
+    End Sub
+
+    Private Sub Optimize_RAM()
+        Add_LV_Title(Dlgs2(9), 1)
+
+        ProgressBar2.Maximum = total_p
+        ProgressBar2.Value = 0
+
+        ' Bytes divided by 1048576 give whole MB; 2048 MB free before and 2300 after gives RAM =
+        ' 252. The result can be zero or negative.
+        Dim mem_before4 As Integer = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576)
+
+        For Each c As Process In Process.GetProcesses
+            ' Processes whose handle cannot be opened throw and are skipped.
+            Try
+                EmptyWorkingSet(c.Handle)
+            Catch
+            End Try
+            ProgressBar2.PerformStep()
+        Next
+
+        RAM = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576 - mem_before4)
+        Add_LV_Item(Dlgs2(4), Dlgs2(10), 4)
+        ProgressBar1.PerformStep()
+    End Sub
+
+#End Region
+
+#Region " Optimizing Done "
+
+    Private Sub DONE()
+        KryptonButton1.Text = Dlgs2(11)
+        Me.UseWaitCursor = False
+        Me.Cursor = Cursors.Arrow
+        ProgressBar2.Value = ProgressBar2.Maximum
+        ProgressBar1.Value = ProgressBar1.Maximum
+
+        Add_LV_Title(Dlgs2(12), 6)
+
+        ' The report follows the same order the tasks ran in.
+        If Optzs(1) = True Then
+            Add_LV_Item(CStr(total_s), Dlgs2(13), 7)
+        End If
+        If Optzs(4) = True Then
+            Add_LV_Item(CStr(total_p), Dlgs2(14), 7)
+        End If
+        If Optzs(3) = True Then
+            Add_LV_Item(Dlgs2(16), Dlgs2(15), 7)
+        End If
+        If Optzs(2) = True Then
+            Add_LV_Item(CStr(RAM) & " MB", Dlgs2(17), 7)
+        End If
+
+        Main.Game_Mode = True
+
+        If KryptonMessageBox.Show(Dlgs2(12) & vbCr & Dlgs2(19), "Gartalin Game Accelerator", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
+            Me.Close()
+            Main.Close()
+        End If
+    End Sub
+
+#End Region
+
+#Region " Cancel/Controls "
+
+    Private Sub Cancel() Handles KryptonButton1.Click
+        ' DONE sets the button to this text, so a match means the work finished and the click only
+        ' closes.
+        If KryptonButton1.Text = Dlgs2(11) Then
+            Main.Game_Mode = True
+            Me.Close()
+
+            Exit Sub
+        End If
+
+        ' Game_Mode must be set before Close, because Me_Closing reads it to restyle the main
+        ' window.
+        Main.Game_Mode = False
+        bw.CancelAsync()
+        Me.Close()
+    End Sub
+
+    Private Sub Me_Closing() Handles Me.FormClosing
+        If Main.Game_Mode = True Then
+            Main.KryptonButton1.Text = Main.Commons(2)
+            Main.NotifyIcon1.Icon = My.Resources.Cache
+            Main.KryptonButton1.Values.Image = My.Resources.Protect
+            Main.KryptonHeaderGroup1.Enabled = False
+        Else
+            Main.KryptonButton1.Text = Main.Commons(1)
+            Main.NotifyIcon1.Icon = Main.Icon
+            Main.KryptonButton1.Values.Image = My.Resources.Cache_1
+            Main.KryptonHeaderGroup1.Enabled = True
+        End If
+    End Sub
+
+#End Region
+
+#Region " ListView "
+
+    Private Sub Add_LV_Item(ByVal item As String, ByVal desc As String, ByVal icon1 As Integer)
+        'Add LV Item
+        Dim newitem As New ComponentFactory.Krypton.Toolkit.KryptonListItem
+        newitem.LongText = item
+        newitem.ShortText = desc
+        newitem.Image = ImageList1.Images.Item(icon1)
+        KryptonListBox1.Items.Add(newitem)
+        ' Selecting the new item scrolls the list to it.
+        KryptonListBox1.SelectedItem = newitem
+    End Sub
+
+    Private Sub Add_LV_Title(ByVal title As String, ByVal jj As Integer)
+        Dim newitem2, newitem22 As New ComponentFactory.Krypton.Toolkit.KryptonListItem
+        newitem22.ShortText = ""
+        ' The same blank item is added twice as a spacer before the heading.
+        KryptonListBox1.Items.Add(newitem22)
+        KryptonListBox1.Items.Add(newitem22)
+
+        newitem2.ShortText = title
+        newitem2.Image = ImageList1.Images.Item(jj)
+        KryptonListBox1.Items.Add(newitem2)
+
+        ' Pumping messages and pausing let the list repaint between steps.
+        Application.DoEvents()
+        System.Threading.Thread.Sleep("50")
+        KryptonListBox1.Refresh()
+    End Sub
+
+#End Region
+
+#Region " BW ENG "
+
+    Private Sub bw_ENDDoWork() Handles bw.RunWorkerCompleted
+        DONE()
+    End Sub
+
+#End Region
+End Class
