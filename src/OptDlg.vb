@@ -73,16 +73,16 @@ Public Class OptDlg
 
     Private Sub Start_Optimizing() Handles bw.DoWork
         ProgressBar1.PerformStep()
-        If Optzs(1) = True Then
+        If Optzs(1) = True AndAlso Not bw.CancellationPending Then
             Optimize_Services()
         End If
-        If Optzs(4) = True Then
+        If Optzs(4) = True AndAlso Not bw.CancellationPending Then
             Optimize_Idle_Tasks()
         End If
-        If Optzs(3) = True Then
+        If Optzs(3) = True AndAlso Not bw.CancellationPending Then
             Begin_Priority_Control()
         End If
-        If Optzs(2) = True Then
+        If Optzs(2) = True AndAlso Not bw.CancellationPending Then
             Optimize_RAM()
         End If
     End Sub
@@ -285,6 +285,8 @@ Public Class OptDlg
 #Region " BW ENG "
 
     Private Sub bw_ENDDoWork() Handles bw.RunWorkerCompleted
+        ' A dialog closed before the work ended was cancelled: it reports nothing.
+        If Not Visible Then Exit Sub
         DONE()
     End Sub
 
