@@ -72,7 +72,7 @@ Public Class OptDlg
     End Sub
 
     Private Sub Start_Optimizing() Handles bw.DoWork
-        ProgressBar1.PerformStep()
+        Invoke(Sub() ProgressBar1.PerformStep())
         If Optzs(1) = True AndAlso Not bw.CancellationPending Then
             Optimize_Services()
         End If
@@ -91,14 +91,17 @@ Public Class OptDlg
 
 #Region " Controls "
 
+    ' The tasks run on the worker thread and hand each change of the dialog's controls to its own
+    ' thread: Mono's controls crash the program when another thread changes them.
+
     Private Sub Optimize_Services()
         Add_LV_Title(Dlgs2(1), 0)
 
         ' The file holds one service name per line.
         Dim s() As String = IO.File.ReadAllLines(File_to_Load)
 
-        ProgressBar2.Value = 0
-        ProgressBar2.Maximum = s.Length
+        Invoke(Sub() ProgressBar2.Value = 0)
+        Invoke(Sub() ProgressBar2.Maximum = s.Length)
         total_s = s.Length
 
         For Each sm As String In s
@@ -111,9 +114,9 @@ Public Class OptDlg
                 svc.Stop()
             Catch
             End Try
-            ProgressBar2.PerformStep()
+            Invoke(Sub() ProgressBar2.PerformStep())
         Next
-        ProgressBar1.PerformStep()
+        Invoke(Sub() ProgressBar1.PerformStep())
 
         Add_LV_Item(Dlgs2(4), Dlgs2(3), 5)
     End Sub
@@ -121,9 +124,9 @@ Public Class OptDlg
     Private Sub Optimize_Idle_Tasks()
         Add_LV_Title(Dlgs2(5), 3)
 
-        ProgressBar2.Maximum = 3
+        Invoke(Sub() ProgressBar2.Maximum = 3)
         ' Starting at 2 of 3 lets the single PerformStep below fill the bar.
-        ProgressBar2.Value = 2
+        Invoke(Sub() ProgressBar2.Value = 2)
 
         Try
             Shell(Environment.SystemDirectory + "/Rundll32.exe advapi32.dll,ProcessIdleTasks", vbHide)
@@ -136,29 +139,29 @@ Public Class OptDlg
         Catch
         End Try
 
-        ProgressBar2.PerformStep()
-        ProgressBar1.PerformStep()
+        Invoke(Sub() ProgressBar2.PerformStep())
+        Invoke(Sub() ProgressBar1.PerformStep())
         Add_LV_Item(Dlgs2(5), Dlgs2(6), 4)
     End Sub
 
     Private Sub Begin_Priority_Control()
         Add_LV_Title(Dlgs2(7), 2)
 
-        ProgressBar2.Maximum = 3
-        ProgressBar2.Value = 2
+        Invoke(Sub() ProgressBar2.Maximum = 3)
+        Invoke(Sub() ProgressBar2.Value = 2)
 
         Main.Start_Ticking()
         Add_LV_Item(Dlgs2(4), Dlgs2(8), 4)
 
-        ProgressBar2.PerformStep()
-        ProgressBar1.PerformStep()
+        Invoke(Sub() ProgressBar2.PerformStep())
+        Invoke(Sub() ProgressBar1.PerformStep())
     End Sub
 
     Private Sub Optimize_RAM()
         Add_LV_Title(Dlgs2(9), 1)
 
-        ProgressBar2.Maximum = total_p
-        ProgressBar2.Value = 0
+        Invoke(Sub() ProgressBar2.Maximum = total_p)
+        Invoke(Sub() ProgressBar2.Value = 0)
 
         ' Bytes divided by 1048576 give whole MB; 2048 MB free before and 2300 after gives RAM =
         ' 252. The result can be zero or negative.
@@ -170,12 +173,12 @@ Public Class OptDlg
                 EmptyWorkingSet(c.Handle)
             Catch
             End Try
-            ProgressBar2.PerformStep()
+            Invoke(Sub() ProgressBar2.PerformStep())
         Next
 
         RAM = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576 - mem_before4)
         Add_LV_Item(Dlgs2(4), Dlgs2(10), 4)
-        ProgressBar1.PerformStep()
+        Invoke(Sub() ProgressBar1.PerformStep())
     End Sub
 
 #End Region
@@ -253,6 +256,10 @@ Public Class OptDlg
 #Region " ListView "
 
     Private Sub Add_LV_Item(ByVal item As String, ByVal desc As String, ByVal icon1 As Integer)
+        If InvokeRequired Then
+            Invoke(Sub() Add_LV_Item(item, desc, icon1))
+            Exit Sub
+        End If
         'Add LV Item
         Dim newitem As New ComponentFactory.Krypton.Toolkit.KryptonListItem
         newitem.LongText = item
@@ -264,6 +271,10 @@ Public Class OptDlg
     End Sub
 
     Private Sub Add_LV_Title(ByVal title As String, ByVal jj As Integer)
+        If InvokeRequired Then
+            Invoke(Sub() Add_LV_Title(title, jj))
+            Exit Sub
+        End If
         Dim newitem2, newitem22 As New ComponentFactory.Krypton.Toolkit.KryptonListItem
         newitem22.ShortText = ""
         ' The same blank item is added twice as a spacer before the heading.
