@@ -119,7 +119,7 @@ Public Class KryptonListItem
     Public Property Image As Image
 
     Public Overrides Function ToString() As String
-        Return ShortText & " " & LongText
+        Return Trim(ShortText & " " & LongText)
     End Function
 End Class
 
