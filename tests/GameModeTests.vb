@@ -73,18 +73,23 @@ Public Class GameModeTests
         Return report
     End Function
 
+    ' The main window's look in game mode or in the normal state.
+    Private Shared Sub Assert_Game_Mode(ByVal window As Main, ByVal inGame As Boolean)
+        Assert.Equal(inGame, window.Game_Mode)
+        Assert.Equal(window.Commons(If(inGame, 2, 1)), window.KryptonButton1.Text)
+        Assert.Equal(Not inGame, window.KryptonHeaderGroup1.Enabled)
+    End Sub
+
     <Fact>
     Public Sub Main_Window_Opens_In_Its_Normal_State()
         On_Ui(Sub(window)
-                  Assert.Equal(window.Commons(1), window.KryptonButton1.Text)
-                  Assert.True(window.KryptonHeaderGroup1.Enabled)
-                  Assert.False(window.Game_Mode)
+                  Assert_Game_Mode(window, False)
               End Sub)
     End Sub
 
     <Theory>
-    <InlineData(3, "Starting priority control", "Priority control: on")>
     <InlineData(2, "Freeing memory", "Memory freed: ")>
+    <InlineData(3, "Starting priority control", "Priority control: on")>
     <InlineData(4, "Running idle tasks", "Processes running: ")>
     Public Sub Game_Mode_Reports_Each_Optimization_And_Its_Button_Leaves_It(ByVal box As Integer, ByVal heading As String, ByVal line As String)
         On_Ui(Sub(window)
@@ -92,14 +97,10 @@ Public Class GameModeTests
 
                   Assert.Contains(heading, report)
                   Assert.StartsWith(line, report.Last)
-                  Assert.True(window.Game_Mode)
-                  Assert.Equal(window.Commons(2), window.KryptonButton1.Text)
-                  Assert.False(window.KryptonHeaderGroup1.Enabled)
+                  Assert_Game_Mode(window, True)
 
                   window.KryptonButton1.PerformClick()
-                  Assert.False(window.Game_Mode)
-                  Assert.Equal(window.Commons(1), window.KryptonButton1.Text)
-                  Assert.True(window.KryptonHeaderGroup1.Enabled)
+                  Assert_Game_Mode(window, False)
               End Sub)
     End Sub
 
@@ -124,9 +125,7 @@ Public Class GameModeTests
                   Dim report() As String = Optimize(window, {1, 2, 3, 4}, DialogResult.Cancel, cancelAt:=True)
 
                   Assert.Null(report)
-                  Assert.False(window.Game_Mode)
-                  Assert.Equal(window.Commons(1), window.KryptonButton1.Text)
-                  Assert.True(window.KryptonHeaderGroup1.Enabled)
+                  Assert_Game_Mode(window, False)
               End Sub)
     End Sub
 
