@@ -44,7 +44,8 @@ Public Class OptDlg
             Optzs(4) = False
         End If
 
-        If Optzs(4) = True Then
+        ' Freeing memory steps its bar once per process, and idle tasks report the count.
+        If Optzs(2) = True Or Optzs(4) = True Then
             total_p = Process.GetProcesses.Length
         End If
 
