@@ -110,9 +110,10 @@ Public Class OptDlg
                 ' A name that cannot be opened or stopped is skipped, but the bar still steps so
                 ' it ends at s.Length. The entry is listed before Stop runs, so it shows even if
                 ' stopping fails.
-                Dim svc As New ServiceProcess.ServiceController(sm)
-                Add_LV_Item(svc.DisplayName, Dlgs2(2), 5)
-                svc.Stop()
+                Using svc As New ServiceProcess.ServiceController(sm)
+                    Add_LV_Item(svc.DisplayName, Dlgs2(2), 5)
+                    svc.Stop()
+                End Using
             Catch
             End Try
             Invoke(Sub() ProgressBar2.PerformStep())
@@ -174,6 +175,7 @@ Public Class OptDlg
                 EmptyWorkingSet(c.Handle)
             Catch
             End Try
+            c.Dispose()
             Invoke(Sub() ProgressBar2.PerformStep())
         Next
 

@@ -3,6 +3,8 @@
 ' program (service name, a tab, display name); all run until Stop is called in this run.
 
 Public Class ServiceController
+    Inherits ComponentModel.Component
+
     Private Shared ReadOnly Installed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Private Shared ReadOnly Stopped As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     Private ReadOnly Name As String
