@@ -59,7 +59,8 @@ Public Class Main
         Dim now As New Dictionary(Of Integer, TimeSpan)
         Dim self As Integer = Process.GetCurrentProcess.Id
 
-        For Each p As Process In Process.GetProcesses
+        Dim all() As Process = Process.GetProcesses
+        For Each p As Process In all
             Try
                 Dim before As TimeSpan
                 Used.TryGetValue(p.Id, before)
@@ -77,6 +78,9 @@ Public Class Main
             game.PriorityClass = ProcessPriorityClass.High
         Catch
         End Try
+        For Each p As Process In all
+            p.Dispose()
+        Next
     End Sub
 
 #End Region
