@@ -35,7 +35,7 @@ Public Class Main
         End If
 
         Dim dlg As New OptDlg
-        dlg.Dlgs2 = {"", "Stopping unneeded services", "Stopped service:", "Unneeded services stopped:", "done",
+        dlg.Texts = {"", "Stopping unneeded services", "Stopped service:", "Unneeded services stopped:", "done",
             "Running idle tasks", "Finished:", "Starting priority control", "Priority control started:",
             "Freeing memory", "Memory freed:", "Close", "Optimization complete", "Services checked:",
             "Processes running:", "Priority control:", "on", "Memory freed:", "Cancel",

@@ -3,15 +3,15 @@ Public Class OptDlg
 #Region " Declarations "
 
     Private File_to_Load As String
-    Private RAM As Integer
-    Private Optzs(4) As Boolean
-    Private total_s As Integer
-    Private total_p As Integer
+    Private RAM_Freed As Integer
+    Private Optimizations(4) As Boolean
+    Private total_services As Integer
+    Private total_processes As Integer
 
     ''' <summary>
     ''' Indices 1 to 19 are read here and must be filled before the form loads.
     ''' </summary>
-    Public Dlgs2(20) As String
+    Public Texts(20) As String
 
     Public Declare Function EmptyWorkingSet Lib "psapi.dll" (ByVal hProcess As Integer) As Integer
 
@@ -20,45 +20,45 @@ Public Class OptDlg
 #Region " Load System Values/Optimizations "
 
     Private Sub Load_System_Values() Handles Me.Load
-        KryptonButton1.Text = Dlgs2(18)
+        KryptonButton1.Text = Texts(18)
         KryptonListBox1.Items.Clear()
 
         If Main.KryptonCheckBox1.Checked = True Then
-            Optzs(1) = True
+            Optimizations(1) = True
         Else
-            Optzs(1) = False
+            Optimizations(1) = False
         End If
         If Main.KryptonCheckBox2.Checked = True Then
-            Optzs(2) = True
+            Optimizations(2) = True
         Else
-            Optzs(2) = False
+            Optimizations(2) = False
         End If
         If Main.KryptonCheckBox3.Checked = True Then
-            Optzs(3) = True
+            Optimizations(3) = True
         Else
-            Optzs(3) = False
+            Optimizations(3) = False
         End If
         If Main.KryptonCheckBox4.Checked = True Then
-            Optzs(4) = True
+            Optimizations(4) = True
         Else
-            Optzs(4) = False
+            Optimizations(4) = False
         End If
 
         ' Freeing memory steps its bar once per process, and idle tasks report the count.
-        If Optzs(2) = True Or Optzs(4) = True Then
-            total_p = Process.GetProcesses.Length
+        If Optimizations(2) = True Or Optimizations(4) = True Then
+            total_processes = Process.GetProcesses.Length
         End If
 
-        Dim x As Integer
-        ' Optzs(0) is never set, so only options 1 to 4 are counted.
-        For Each optz In Optzs
-            If optz = True Then x += 1
+        Dim checked As Integer
+        ' Optimizations(0) is never set, so only options 1 to 4 are counted.
+        For Each optimization In Optimizations
+            If optimization = True Then checked += 1
         Next
 
         ProgressBar1.Value = 0
         ' Start_Optimizing steps once up front and once per checked task, so Maximum is the task
         ' count plus one; two checked boxes give 3.
-        ProgressBar1.Maximum = x + 1
+        ProgressBar1.Maximum = checked + 1
 
         If My.Computer.Info.OSVersion.StartsWith("5") Then
             File_to_Load = Application.StartupPath & "\services_xp.mzgb"
@@ -74,16 +74,16 @@ Public Class OptDlg
 
     Private Sub Start_Optimizing() Handles bw.DoWork
         Invoke(Sub() ProgressBar1.PerformStep())
-        If Optzs(1) = True AndAlso Not bw.CancellationPending Then
+        If Optimizations(1) = True AndAlso Not bw.CancellationPending Then
             Optimize_Services()
         End If
-        If Optzs(4) = True AndAlso Not bw.CancellationPending Then
+        If Optimizations(4) = True AndAlso Not bw.CancellationPending Then
             Optimize_Idle_Tasks()
         End If
-        If Optzs(3) = True AndAlso Not bw.CancellationPending Then
+        If Optimizations(3) = True AndAlso Not bw.CancellationPending Then
             Begin_Priority_Control()
         End If
-        If Optzs(2) = True AndAlso Not bw.CancellationPending Then
+        If Optimizations(2) = True AndAlso Not bw.CancellationPending Then
             Optimize_RAM()
         End If
     End Sub
@@ -96,22 +96,22 @@ Public Class OptDlg
     ' thread: Mono's controls crash the program when another thread changes them.
 
     Private Sub Optimize_Services()
-        Add_LV_Title(Dlgs2(1), 0)
+        Add_LV_Title(Texts(1), 0)
 
         ' The file holds one service name per line.
-        Dim s() As String = IO.File.ReadAllLines(File_to_Load)
+        Dim services() As String = IO.File.ReadAllLines(File_to_Load)
 
         Invoke(Sub() ProgressBar2.Value = 0)
-        Invoke(Sub() ProgressBar2.Maximum = s.Length)
-        total_s = s.Length
+        Invoke(Sub() ProgressBar2.Maximum = services.Length)
+        total_services = services.Length
 
-        For Each sm As String In s
+        For Each service As String In services
             Try
                 ' A name that cannot be opened or stopped is skipped, but the bar still steps so
-                ' it ends at s.Length. The entry is listed before Stop runs, so it shows even if
+                ' it ends at services.Length. The entry is listed before Stop runs, so it shows even if
                 ' stopping fails.
-                Using svc As New ServiceProcess.ServiceController(sm)
-                    Add_LV_Item(svc.DisplayName, Dlgs2(2), 5)
+                Using svc As New ServiceProcess.ServiceController(service)
+                    Add_LV_Item(svc.DisplayName, Texts(2), 5)
                     svc.Stop()
                 End Using
             Catch
@@ -120,11 +120,11 @@ Public Class OptDlg
         Next
         Invoke(Sub() ProgressBar1.PerformStep())
 
-        Add_LV_Item(Dlgs2(4), Dlgs2(3), 5)
+        Add_LV_Item(Texts(4), Texts(3), 5)
     End Sub
 
     Private Sub Optimize_Idle_Tasks()
-        Add_LV_Title(Dlgs2(5), 3)
+        Add_LV_Title(Texts(5), 3)
 
         Invoke(Sub() ProgressBar2.Maximum = 3)
         ' Starting at 2 of 3 lets the single PerformStep below fill the bar.
@@ -143,31 +143,31 @@ Public Class OptDlg
 
         Invoke(Sub() ProgressBar2.PerformStep())
         Invoke(Sub() ProgressBar1.PerformStep())
-        Add_LV_Item(Dlgs2(5), Dlgs2(6), 4)
+        Add_LV_Item(Texts(5), Texts(6), 4)
     End Sub
 
     Private Sub Begin_Priority_Control()
-        Add_LV_Title(Dlgs2(7), 2)
+        Add_LV_Title(Texts(7), 2)
 
         Invoke(Sub() ProgressBar2.Maximum = 3)
         Invoke(Sub() ProgressBar2.Value = 2)
 
         Main.Start_Ticking()
-        Add_LV_Item(Dlgs2(4), Dlgs2(8), 4)
+        Add_LV_Item(Texts(4), Texts(8), 4)
 
         Invoke(Sub() ProgressBar2.PerformStep())
         Invoke(Sub() ProgressBar1.PerformStep())
     End Sub
 
     Private Sub Optimize_RAM()
-        Add_LV_Title(Dlgs2(9), 1)
+        Add_LV_Title(Texts(9), 1)
 
-        Invoke(Sub() ProgressBar2.Maximum = total_p)
+        Invoke(Sub() ProgressBar2.Maximum = total_processes)
         Invoke(Sub() ProgressBar2.Value = 0)
 
-        ' Bytes divided by 1048576 give whole MB; 2048 MB free before and 2300 after gives RAM =
+        ' Bytes divided by 1048576 give whole MB; 2048 MB free before and 2300 after gives RAM_Freed =
         ' 252. The result can be zero or negative.
-        Dim mem_before4 As Integer = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576)
+        Dim mem_before As Integer = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576)
 
         For Each c As Process In Process.GetProcesses
             ' Processes whose handle cannot be opened throw and are skipped.
@@ -179,8 +179,8 @@ Public Class OptDlg
             Invoke(Sub() ProgressBar2.PerformStep())
         Next
 
-        RAM = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576 - mem_before4)
-        Add_LV_Item(Dlgs2(4), Dlgs2(10), 4)
+        RAM_Freed = Int(My.Computer.Info.AvailablePhysicalMemory / 1048576 - mem_before)
+        Add_LV_Item(Texts(4), Texts(10), 4)
         Invoke(Sub() ProgressBar1.PerformStep())
     End Sub
 
@@ -188,32 +188,32 @@ Public Class OptDlg
 
 #Region " Optimizing Done "
 
-    Private Sub DONE()
-        KryptonButton1.Text = Dlgs2(11)
+    Private Sub Done()
+        KryptonButton1.Text = Texts(11)
         Me.UseWaitCursor = False
         Me.Cursor = Cursors.Arrow
         ProgressBar2.Value = ProgressBar2.Maximum
         ProgressBar1.Value = ProgressBar1.Maximum
 
-        Add_LV_Title(Dlgs2(12), 6)
+        Add_LV_Title(Texts(12), 6)
 
         ' The report follows the same order the tasks ran in.
-        If Optzs(1) = True Then
-            Add_LV_Item(CStr(total_s), Dlgs2(13), 7)
+        If Optimizations(1) = True Then
+            Add_LV_Item(CStr(total_services), Texts(13), 7)
         End If
-        If Optzs(4) = True Then
-            Add_LV_Item(CStr(total_p), Dlgs2(14), 7)
+        If Optimizations(4) = True Then
+            Add_LV_Item(CStr(total_processes), Texts(14), 7)
         End If
-        If Optzs(3) = True Then
-            Add_LV_Item(Dlgs2(16), Dlgs2(15), 7)
+        If Optimizations(3) = True Then
+            Add_LV_Item(Texts(16), Texts(15), 7)
         End If
-        If Optzs(2) = True Then
-            Add_LV_Item(CStr(RAM) & " MB", Dlgs2(17), 7)
+        If Optimizations(2) = True Then
+            Add_LV_Item(CStr(RAM_Freed) & " MB", Texts(17), 7)
         End If
 
         Main.Game_Mode = True
 
-        If KryptonMessageBox.Show(Dlgs2(12) & vbCr & Dlgs2(19), "Gartalin Game Accelerator", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
+        If KryptonMessageBox.Show(Texts(12) & vbCr & Texts(19), "Gartalin Game Accelerator", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
             Me.Close()
             Main.Close()
         End If
@@ -226,7 +226,7 @@ Public Class OptDlg
     Private Sub Cancel() Handles KryptonButton1.Click
         ' DONE sets the button to this text, so a match means the work finished and the click only
         ' closes.
-        If KryptonButton1.Text = Dlgs2(11) Then
+        If KryptonButton1.Text = Texts(11) Then
             Main.Game_Mode = True
             Me.Close()
 
@@ -258,35 +258,35 @@ Public Class OptDlg
 
 #Region " ListView "
 
-    Private Sub Add_LV_Item(ByVal item As String, ByVal desc As String, ByVal icon1 As Integer)
+    Private Sub Add_LV_Item(ByVal item As String, ByVal desc As String, ByVal image_index As Integer)
         If InvokeRequired Then
-            Invoke(Sub() Add_LV_Item(item, desc, icon1))
+            Invoke(Sub() Add_LV_Item(item, desc, image_index))
             Exit Sub
         End If
         'Add LV Item
         Dim newitem As New ComponentFactory.Krypton.Toolkit.KryptonListItem
         newitem.LongText = item
         newitem.ShortText = desc
-        newitem.Image = ImageList1.Images.Item(icon1)
+        newitem.Image = ImageList1.Images.Item(image_index)
         KryptonListBox1.Items.Add(newitem)
         ' Selecting the new item scrolls the list to it.
         KryptonListBox1.SelectedItem = newitem
     End Sub
 
-    Private Sub Add_LV_Title(ByVal title As String, ByVal jj As Integer)
+    Private Sub Add_LV_Title(ByVal title As String, ByVal image_index As Integer)
         If InvokeRequired Then
-            Invoke(Sub() Add_LV_Title(title, jj))
+            Invoke(Sub() Add_LV_Title(title, image_index))
             Exit Sub
         End If
-        Dim newitem2, newitem22 As New ComponentFactory.Krypton.Toolkit.KryptonListItem
-        newitem22.ShortText = ""
+        Dim title_item, spacer As New ComponentFactory.Krypton.Toolkit.KryptonListItem
+        spacer.ShortText = ""
         ' The same blank item is added twice as a spacer before the heading.
-        KryptonListBox1.Items.Add(newitem22)
-        KryptonListBox1.Items.Add(newitem22)
+        KryptonListBox1.Items.Add(spacer)
+        KryptonListBox1.Items.Add(spacer)
 
-        newitem2.ShortText = title
-        newitem2.Image = ImageList1.Images.Item(jj)
-        KryptonListBox1.Items.Add(newitem2)
+        title_item.ShortText = title
+        title_item.Image = ImageList1.Images.Item(image_index)
+        KryptonListBox1.Items.Add(title_item)
 
         ' Pumping messages and pausing let the list repaint between steps.
         Application.DoEvents()
@@ -296,12 +296,12 @@ Public Class OptDlg
 
 #End Region
 
-#Region " BW ENG "
+#Region " BW End "
 
-    Private Sub bw_ENDDoWork() Handles bw.RunWorkerCompleted
+    Private Sub bw_RunWorkerCompleted() Handles bw.RunWorkerCompleted
         ' A dialog closed before the work ended was cancelled: it reports nothing.
         If Not Visible Then Exit Sub
-        DONE()
+        Done()
     End Sub
 
 #End Region
