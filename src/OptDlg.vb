@@ -132,12 +132,9 @@ Public Class OptDlg
 
         Try
             Shell(Environment.SystemDirectory + "/Rundll32.exe advapi32.dll,ProcessIdleTasks", vbHide)
-            Dim time As Integer
-            Dim numrnd As New Random
             ' Shell does not wait, so this pauses 3 to just under 7 seconds to give the idle tasks
             ' time to run.
-            time = numrnd.Next(3000, 7000)
-            Threading.Thread.Sleep(time)
+            Threading.Thread.Sleep(New Random().Next(3000, 7000))
         Catch
         End Try
 
@@ -290,7 +287,7 @@ Public Class OptDlg
 
         ' Pumping messages and pausing let the list repaint between steps.
         Application.DoEvents()
-        System.Threading.Thread.Sleep("50")
+        System.Threading.Thread.Sleep(50)
         KryptonListBox1.Refresh()
     End Sub
 
